@@ -211,11 +211,16 @@ Public Class playlist
                     my_computer.Nodes(i).Tag = drive.Drives(drive_letters(i)).DriveLetter & ":\"
                 ElseIf d_type = "Remote" Then
                     'uses the networks mapped disks name, i.e (DATA on (F: )
-                    If drive.Drives(drive_letters(i)).VolumeName.Length Then
-                        d_type = drive.Drives(drive_letters(i)).VolumeName
-                    Else
+                    Try
+                        If drive.Drives(drive_letters(i)).VolumeName.Length Then
+                            d_type = drive.Drives(drive_letters(i)).VolumeName
+                        Else
+                            d_type = "Network Disk"
+                        End If
+                    Catch err As Exception
+                        ' a disconnected drive has no volume name to read
                         d_type = "Network Disk"
-                    End If
+                    End Try
                     ' There is no space before "(" here, as in "Network Disk(F)". The letter is
                     ' still second to last, which is all BeforeExpand needs.
                     my_computer.Nodes(i).Text = d_type & "(" & drive.Drives(drive_letters(i)).DriveLetter & ")"
@@ -399,6 +404,7 @@ Public Class playlist
                 v2_track.Clear()
                 v2_year.Clear()
                 v2_comment.Clear()
+                v2_genre.Text = ""
                 v2_url.Clear()
             Else
                 fields(2, True)
@@ -582,7 +588,8 @@ Public Class playlist
         ' my computer=2, Network Places =3, in this case don't try to show the files
         ' because there aren't any of those folders which have files you can list
         If 2 = TreeView1.SelectedNode.SelectedImageIndex Or _
-            3 = TreeView1.SelectedNode.SelectedImageIndex _
+            3 = TreeView1.SelectedNode.SelectedImageIndex Or _
+            TreeView1.SelectedNode.Tag Is Nothing _
             Then Exit Sub
         show_files()
     End Sub
@@ -608,7 +615,7 @@ Public Class playlist
             Exit Sub
         End Try
         For Each file In directory_info.GetFiles()
-            If file.Extension = ".mp3" Then
+            If LCase(file.Extension) = ".mp3" Then
                 CheckedListBox1.Items.Add(file.Name)
             End If
         Next
@@ -710,6 +717,9 @@ Public Class playlist
         Dim new_filename As String
         Dim old_filename As String
         Dim old_path As String = Path_Label.Text
+        ' Clearing the list leaves no selection. Nothing is saved here: show_files saves first, and
+        ' a rename may have moved the file.
+        If CheckedListBox1.SelectedIndex = -1 Then Exit Sub
         old_filename = File_Name_Label.Text
         update_mp3(old_path & old_filename)
         ' The item text is the bare file name; the selected tree node's Tag supplies the folder.
@@ -1216,6 +1226,9 @@ Public Class playlist
                 MsgBox("could not open: " & new_file & err.ToString)
             End Try
         Next
+        If CheckedListBox1.SelectedIndex = -1 Then
+            CheckedListBox1.SelectedIndex = 0
+        End If
         show_with((TreeView1.SelectedNode.Tag), CheckedListBox1.Items(CheckedListBox1.SelectedIndex))
 
     End Sub
@@ -1361,7 +1374,7 @@ Public Class playlist
         ' checked => unchecked
         ' the user clicking a check box returns a mouse_down after a selected_index_changed   
         ' thus the previous index is great for de-bounceing the mouse down
-        If e.X < 15 And previous_index(1) <> CheckedListBox1.SelectedIndex Then
+        If e.X < 15 And previous_index(1) <> CheckedListBox1.SelectedIndex And CheckedListBox1.SelectedIndex <> -1 Then
             If CheckedListBox1.GetItemCheckState(CheckedListBox1.SelectedIndex) = CheckState.Unchecked Then
                 CheckedListBox1.SetItemCheckState(CheckedListBox1.SelectedIndex, CheckState.Checked)
             Else

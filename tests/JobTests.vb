@@ -54,9 +54,12 @@ Public Class JobTests
         form.TextBox1.Text = "Edited"
         form.TreeView1.SelectedNode = form.TreeView1.Nodes(0)
         Assert.Equal("Edited", tag_of("a.mp3", TagLib.TagTypes.Id3v1).Title)
-        File.Move(in_music("a.mp3"), in_music("d.mp3"))
+        ' A click by the left edge of the emptied list, where no file is selected.
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(form.CheckedListBox1, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 100, 0)})
+        File.Move(in_music("a.mp3"), in_music("D.MP3"))
         open_music()
-        Assert.Equal(New String() {"b.mp3", "c.mp3", "d.mp3"}, form.CheckedListBox1.Items.Cast(Of String)().ToArray())
+        Assert.Equal(New String() {"b.mp3", "c.mp3", "D.MP3"}, form.CheckedListBox1.Items.Cast(Of String)().ToArray())
     End Sub
 
     <Fact>
@@ -81,6 +84,7 @@ Public Class JobTests
         Assert.True(form.v1_checkbox.Checked)
         Assert.False(form.v2_checkbox.Checked)
         Assert.Equal("", form.v2_song.Text)
+        Assert.Equal("", form.v2_genre.Text)
         Assert.False(form.v2_song.Enabled)
     End Sub
 
@@ -174,9 +178,8 @@ Public Class JobTests
     <Fact>
     Public Sub Tags_from_file_names()
         make_mp3("Band - 7 - Tune.mp3", Nothing, Nothing, Nothing, Nothing)
-        open_music()
-        form.CheckedListBox1.SelectedItem = "Band - 7 - Tune.mp3"
-        form.CheckedListBox1.SetItemChecked(form.CheckedListBox1.SelectedIndex, True)
+        open_music() ' the file is checked while none is selected
+        form.CheckedListBox1.SetItemChecked(form.CheckedListBox1.Items.IndexOf("Band - 7 - Tune.mp3"), True)
         form.TabControl2.SelectedTab = form.TabPage2
         form.TextBox8.Text = "%1 - %4 - %2.mp3"
         form.start_copying.PerformClick()
