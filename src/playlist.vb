@@ -84,7 +84,7 @@ Public Class playlist
     ''' Builds the fixed top of the tree. Deeper folders are listed when a node expands, in
     ''' TreeView1_BeforeExpand.
     ''' </summary>
-    Private Function generate_tree_view() As Integer
+    Private Sub generate_tree_view()
         Dim node, mynode, desktop, my_computer, my_network As TreeNode
         Dim drive_letters() As String
         Dim i As Integer
@@ -181,7 +181,7 @@ Public Class playlist
                     ' the idea here is to get the volume name and what you want to call
                     ' most of your local disks, i.e. (REMAPPABLE (C:))
                     If drive.Drives(drive_letters(i)).VolumeName.Length Then
-                        drivelist = drive.Drives(drive_letters(i)).VolumeName.ToString
+                        drivelist = drive.Drives(drive_letters(i)).VolumeName
                     Else
                         drivelist = "Local Disk"
                     End If
@@ -196,7 +196,7 @@ Public Class playlist
                         ' try to read the description of the CDRom, if it's in the drive
                         ' if not use CDROM (<drive letter>)
                         If drive.Drives(drive_letters(i)).VolumeName.Length Then
-                            drivelist = drive.Drives(drive_letters(i)).VolumeName.ToString
+                            drivelist = drive.Drives(drive_letters(i)).VolumeName
                         Else
                             drivelist = "CDRom"
                         End If
@@ -242,7 +242,7 @@ Public Class playlist
             MsgBox("Cannot read filesystem:" & err.ToString)
             End
         End Try 'File system
-    End Function 'Generate_TreeView
+    End Sub 'Generate_TreeView
     ''' <summary>
     ''' Writes only the tag versions edited since the last load or save, then clears both flags even
     ''' if a write failed. A cleared version checkbox removes that tag from the file.
@@ -511,17 +511,14 @@ Public Class playlist
     Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
         ' we only need to work on selecting sub folders when the user clicks on the 
         ' little plus to the left of the folder
-        Dim startpath As String
-        Dim current_directory As Object
+        Dim current_directory As System.IO.DirectoryInfo
         Dim this_subdirectory As System.IO.DirectoryInfo
         ' ImageIndex doubles as the node type: 1 My Documents, 4 floppy, 5 local disk, 6 CD, 7
         ' closed folder, 10 network drive. Any other index is not relisted, including open folders
         ' (8) and the Desktop, My Computer and My Network Places nodes.
         Select Case e.Node.ImageIndex
             Case Is = 1 ' my documents
-                startpath = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
-                current_directory = New System.IO.DirectoryInfo(startpath & "\")
-                startpath = Nothing
+                current_directory = New System.IO.DirectoryInfo(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\")
 
             Case Is = 4 ' floppy
                 ' A drive node carries its letter as the second-to-last character of Text, as
@@ -559,10 +556,9 @@ Public Class playlist
                 node.SelectedImageIndex = 7
                 node.Tag = this_subdirectory.FullName & "\"
                 e.Node.Nodes.Add(node)
-                Dim sub_subdirectory As New System.IO.DirectoryInfo(this_subdirectory.FullName.ToString)
                 ' Only one level down is checked, to decide whether the child gets a placeholder
                 ' and therefore a plus sign.
-                If sub_subdirectory.GetDirectories.Length Then
+                If this_subdirectory.GetDirectories.Length Then
                     node.Nodes.Add("")
                 End If
             Next this_subdirectory
@@ -815,11 +811,8 @@ Public Class playlist
     Private Sub copy_v1_to_v2()
         Dim i As Integer
         Dim file As String
-        Dim skip_selected As Boolean
-        skip_selected = False
         For Each i In CheckedListBox1.CheckedIndices
             If i = CheckedListBox1.SelectedIndex Then
-                skip_selected = True
                 Continue For
             End If
             Try
@@ -895,11 +888,8 @@ Public Class playlist
     Private Sub copy_v2_to_v1()
         Dim i As Integer
         Dim file As String
-        Dim skip_selected As Boolean
-        skip_selected = False
         For Each i In CheckedListBox1.CheckedIndices
             If i = CheckedListBox1.SelectedIndex Then
-                skip_selected = True
                 Continue For
             End If
             Try
@@ -1037,7 +1027,7 @@ Public Class playlist
                 ' GetFullPath resolves ".." and other relative parts. Because Tag ends with "\",
                 ' only names inside the folder or its subfolders pass. With "C:\Music\", the
                 ' pattern "..\x.mp3" resolves to "C:\x.mp3" and is rejected.
-                Dim base_folder As String = System.IO.Path.GetFullPath(CStr(TreeView1.SelectedNode.Tag))
+                Dim base_folder As String = System.IO.Path.GetFullPath(TreeView1.SelectedNode.Tag)
                 new_file_name = System.IO.Path.GetFullPath(TreeView1.SelectedNode.Tag & new_file_name)
                 If Not new_file_name.StartsWith(base_folder, StringComparison.OrdinalIgnoreCase) Then
                     ' The exception is caught below, so this file keeps its name and the loop goes
@@ -1229,7 +1219,7 @@ Public Class playlist
         If CheckedListBox1.SelectedIndex = -1 Then
             CheckedListBox1.SelectedIndex = 0
         End If
-        show_with((TreeView1.SelectedNode.Tag), CheckedListBox1.Items(CheckedListBox1.SelectedIndex))
+        show_with(TreeView1.SelectedNode.Tag, CheckedListBox1.Items(CheckedListBox1.SelectedIndex))
 
     End Sub
     Private Sub select_all()
