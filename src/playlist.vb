@@ -94,7 +94,7 @@ Public Class playlist
         Dim parent As System.IO.DirectoryInfo
         Dim drive As Scripting.FileSystemObject
         Dim d_type As String
-        Dim drivelist As String
+        Dim drive_name As String
         TreeView1.Nodes.Clear()
         CheckedListBox1.Items.Clear()
         ' Add the "Desktop" base folder
@@ -181,13 +181,13 @@ Public Class playlist
                     ' the idea here is to get the volume name and what you want to call
                     ' most of your local disks, i.e. (REMAPPABLE (C:))
                     If drive.Drives(drive_letters(i)).VolumeName.Length Then
-                        drivelist = drive.Drives(drive_letters(i)).VolumeName
+                        drive_name = drive.Drives(drive_letters(i)).VolumeName
                     Else
-                        drivelist = "Local Disk"
+                        drive_name = "Local Disk"
                     End If
                     ' Text must end with the drive letter followed by ")", as in "Local Disk (C)",
                     ' because BeforeExpand reads the letter from that position.
-                    my_computer.Nodes(i).Text = drivelist & " (" & drive.Drives(drive_letters(i)).DriveLetter & ")"
+                    my_computer.Nodes(i).Text = drive_name & " (" & drive.Drives(drive_letters(i)).DriveLetter & ")"
                     my_computer.Nodes(i).SelectedImageIndex = 5
                     my_computer.Nodes(i).ImageIndex = 5
                     my_computer.Nodes(i).Tag = drive.Drives(drive_letters(i)).DriveLetter & ":\"
@@ -196,16 +196,16 @@ Public Class playlist
                         ' try to read the description of the CDRom, if it's in the drive
                         ' if not use CDROM (<drive letter>)
                         If drive.Drives(drive_letters(i)).VolumeName.Length Then
-                            drivelist = drive.Drives(drive_letters(i)).VolumeName
+                            drive_name = drive.Drives(drive_letters(i)).VolumeName
                         Else
-                            drivelist = "CDRom"
+                            drive_name = "CDRom"
                         End If
                     Catch err As Exception
                         ' if the CDRom is not in the drive use the generic name
                         ' so you can still see the drive letter.
-                        drivelist = "CDRom"
+                        drive_name = "CDRom"
                     End Try
-                    my_computer.Nodes(i).Text = drivelist & " (" & drive.Drives(drive_letters(i)).DriveLetter & ")"
+                    my_computer.Nodes(i).Text = drive_name & " (" & drive.Drives(drive_letters(i)).DriveLetter & ")"
                     my_computer.Nodes(i).SelectedImageIndex = 6
                     my_computer.Nodes(i).ImageIndex = 6
                     my_computer.Nodes(i).Tag = drive.Drives(drive_letters(i)).DriveLetter & ":\"
@@ -963,16 +963,16 @@ Public Class playlist
     Private Sub rename_files()
         Dim i As Integer
         Dim file, new_file_name, file_pattern As String
-        Dim _1_or_2 As Boolean
+        Dim from_v1 As Boolean
         If CheckedListBox1.CheckedItems.Count = 0 Then
             MsgBox("You must check one or more mp3 files for this function to work")
             Exit Sub
         End If
         ' RadioButton1 selects v1 tag values; otherwise v2 values are used.
         If RadioButton1.Checked = True Then
-            _1_or_2 = True
+            from_v1 = True
         Else
-            _1_or_2 = False
+            from_v1 = False
         End If
         file_pattern = TextBox7.Text
         If CheckedListBox1.CheckedIndices.Count = 0 Then
@@ -986,7 +986,7 @@ Public Class playlist
                 ' album "B", track "07" and song "C", the pattern "%1 - %3 - %4 - %2.mp3" gives "A
                 ' - B - 07 - C.mp3".
                 new_file_name = file_pattern
-                If _1_or_2 = True Then
+                If from_v1 = True Then
                     mp3_file = Nothing
                     mp3_file = New id3.Cmp3_idClass
                     mp3_file.v1_read(file)
@@ -1056,8 +1056,8 @@ Public Class playlist
         Dim order_codes(3) As Integer
         Dim num_of_specs, start_at, comparator, end_at As Integer
         Dim field_positions() As Integer
-        Dim spacers() As String
-        Dim replacement_fields() As String
+        Dim field_codes() As String
+        Dim separators() As String
         ' order_codes holds up to four positions, one for each placeholder %1 to %4. Only the
         ' first occurrence of each placeholder counts.
         num_of_specs = 0
@@ -1108,20 +1108,20 @@ Public Class playlist
             comparator = comparator + 1
         End While
 
-        ReDim spacers(num_of_specs - 1)
+        ReDim field_codes(num_of_specs - 1)
         For comparator = 0 To num_of_specs - 1
-            ' spacers(k) holds the digit after the k-th "%" in pattern order, and the Select below
-            ' uses it to pick the field. For the example this is "1", "3", "4", "2".
-            spacers(comparator) = file_pattern.Chars(field_positions(comparator) + 1)
+            ' field_codes(k) holds the digit after the k-th "%" in pattern order, and the Select
+            ' below uses it to pick the field. For the example this is "1", "3", "4", "2".
+            field_codes(comparator) = file_pattern.Chars(field_positions(comparator) + 1)
         Next comparator
         ' at this point we know the order of the things in the file pattern based on 
         ' how replacement index's are valued % 1 = 1, % 2=2, % 3=3 % 4 = 4 and how
         ' these digits are arranged in replacement fields.
-        ReDim replacement_fields(num_of_specs - 1)
+        ReDim separators(num_of_specs - 1)
         For comparator = 0 To num_of_specs - 1
             ' A separator is the text from the end of one placeholder (position + 2) up to the
             ' start of the next. For the example this is " - ", " - ", " - ", ".mp3".
-            replacement_fields(comparator) = file_pattern.Substring(field_positions(comparator) + 2, field_positions(comparator + 1) - (field_positions(comparator) + 2))
+            separators(comparator) = file_pattern.Substring(field_positions(comparator) + 2, field_positions(comparator + 1) - (field_positions(comparator) + 2))
         Next comparator
         ' and how the numbers are associtaed with there search strings
         ' i.e. 1,2,3,4 = -1,-2,3-,SOMETHING
@@ -1143,8 +1143,8 @@ Public Class playlist
                 For comparator = 0 To num_of_specs - 1
                     ' If the separator is not found, IndexOf gives -1 and Substring throws. The
                     ' Catch reports this file and the loop goes on to the next one.
-                    end_at = new_file.IndexOf(replacement_fields(comparator), start_at)
-                    Select Case spacers(comparator)
+                    end_at = new_file.IndexOf(separators(comparator), start_at)
+                    Select Case field_codes(comparator)
                         Case Is = "1" 'artist
                             artist = new_file.Substring(start_at, end_at - start_at)
                         Case Is = "2"   'songtitle
@@ -1167,7 +1167,7 @@ Public Class playlist
                             Exit Sub
 
                     End Select
-                    start_at = end_at + replacement_fields(comparator).Length
+                    start_at = end_at + separators(comparator).Length
                 Next comparator
                 ' This leaves the whole method, not just this file. The remaining checked files
                 ' are not processed and the selected file is not redisplayed. A pattern without
